@@ -46,7 +46,7 @@ Public Class frmMain
                 Case 100 ' assume frequency displayed in Logger32
                     ' LParam / 1000 is shown as kHz, so 14074000 gives "14074.0 kHz". Values under
                     ' 1000 lose the leading zero, so 500 gives ".5 kHz".
-                    strFreq = Format(m.LParam / 1000, "#.0") & " kHz"
+                    strFreq = Format(m.LParam.ToInt64() / 1000, "#.0") & " kHz"
                     frmFreqList.Label3.Text = strFreq & " " & strMode
                     If ToolStripMenuItem2.Checked Then
                         Label5.Text = strFreq
