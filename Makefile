@@ -1,7 +1,7 @@
 # Builds yourRadio, the tests and the user32 stand-in beside each exe; `make test` runs the
 # tests (they need an X display: xvfb-run -a make test).
 SHELL = /bin/bash
-OUTPUTS = src/bin/Debug/net48 tests/bin/Debug/net48
+OUTPUTS = src/bin/Debug/net48 stubs/Logger32/bin/Debug/net48 tests/bin/Debug/net48
 XUNIT = $(HOME)/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 
 build:

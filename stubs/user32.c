@@ -7,19 +7,29 @@
  * Registered message numbers are X atoms, which are the same for one name in every client of a
  * display, moved into RegisterWindowMessage's range.
  */
-#include <stdlib.h>
+#define _GNU_SOURCE
 #include <string.h>
+#include <sys/mman.h>
 #include <X11/Xlib.h>
 #include <X11/Xutil.h>
 
 #define WM_SETTEXT 12
 
 static Display *display;
+static XErrorHandler mono_handler;
+
+/* A window may be gone by the time it is named or sent to: that is no reason to stop. */
+static int on_error(Display *d, XErrorEvent *e)
+{
+    return d == display || !mono_handler ? 0 : mono_handler(d, e);
+}
 
 static Display *open_display(void)
 {
-    if (!display)
+    if (!display) {
         display = XOpenDisplay(NULL);
+        mono_handler = XSetErrorHandler(on_error);
+    }
     return display;
 }
 
@@ -98,12 +108,20 @@ int PostMessageA(Window hwnd, unsigned int msg, int wparam, long lparam)
 /*
  * Messages to another window cannot be waited for here, so this posts too. WM_SETTEXT's string
  * lives only for this call: a copy goes in LParam for the receiver (in this process) to read.
+ * A ClientMessage carries 32 bits a value, so the copy is placed below 2 GiB; it is not freed,
+ * as nothing tells when the receiver has read it.
  */
 long SendMessageA(Window hwnd, unsigned int msg, int wparam, long lparam)
 {
-    if (msg == WM_SETTEXT)
-        lparam = (long)strdup(lparam ? (const char *)lparam : "");
-    else
+    if (msg == WM_SETTEXT) {
+        const char *text = lparam ? (const char *)lparam : "";
+        char *copy = mmap(NULL, strlen(text) + 1, PROT_READ | PROT_WRITE,
+                          MAP_PRIVATE | MAP_ANONYMOUS | MAP_32BIT, -1, 0);
+        if (copy == MAP_FAILED)
+            return -1;
+        lparam = (long)strcpy(copy, text);
+    } else {
         lparam = (int)lparam;
+    }
     return post(hwnd, msg, wparam, lparam) ? 0 : -1;
 }

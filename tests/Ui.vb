@@ -30,8 +30,14 @@ Module Ui
                          Catch ex As Exception
                              failure = ex
                          Finally
-                             ' Each test ends as the program does, so the next one starts anew.
+                             ' Each test ends as the program does, and with Logger32 gone, so the
+                             ' next one starts anew.
                              If My.MyProject.Forms.frmMain.Visible Then My.MyProject.Forms.frmMain.Close()
+                             For Each open In Application.OpenForms.Cast(Of Form)().ToList()
+                                 open.Close()
+                             Next
+                             Connected = False
+                             Logger32TextBoxhWnd = IntPtr.Zero
                              Pump(100)
                          End Try
                          done.Set()
