@@ -1,5 +1,4 @@
 Option Explicit On
-Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' State shared with Logger32 and the user32 calls that carry its registered messages.

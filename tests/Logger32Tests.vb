@@ -1,5 +1,4 @@
 Option Explicit On
-Imports Logger32
 
 ' Jobs 2 to 8 and the exit notice of job 14: Logger32's stand-in and yourRadio in one process,
 ' as the stand-in runs them, talking through real messages. Each waits out the 5 s poll.

@@ -1,7 +1,4 @@
 Option Explicit On
-Imports System.Collections.Concurrent
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 
 ''' <summary>
 ''' Runs each test on one thread, as the program runs on its one UI thread: Mono hands X events
