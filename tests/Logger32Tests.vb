@@ -155,4 +155,28 @@ Public Class Logger32Tests
                    Assert.Contains("Logger32 1: WParam 4 LParam 0", received.ToString())
                End Sub)
     End Sub
+
+    <Fact>
+    Sub ExitingTheProgramSavesEverySetting()
+        ' yourRadio.exe in a process of its own, as users run it, with no settings saved yet. It
+        ' connects to this Logger32, which closes its window.
+        Ui.Run(Sub()
+                   Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+                   Dim start As New ProcessStartInfo("mono", "yourRadio.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+                   start.EnvironmentVariables("XDG_DATA_HOME") = folder
+                   logger = New frmLogger32 With {.Log = received}
+                   logger.Show()
+                   Using program = Process.Start(start)
+                       Assert.True(Ui.WaitFor(Function() received.ToString().Contains("WParam 3"), 8000))
+                       Dim window = Text.RegularExpressions.Regex.Match(received.ToString(), "WParam 1 LParam (\d+)").Groups(1).Value
+                       PostMessage(New IntPtr(CLng(window)), &H10, 0, IntPtr.Zero) ' WM_CLOSE
+                       Assert.True(Ui.WaitFor(Function() program.HasExited AndAlso logger.yourRadioLeft, 5000))
+                   End Using
+                   Dim saved = IO.File.ReadAllText(IO.Directory.GetFiles(folder, "user.config", IO.SearchOption.AllDirectories).Single())
+                   IO.Directory.Delete(folder, True)
+                   ' Settings left at their defaults too: a white background, the radio names.
+                   Assert.Contains("<value>White</value>", saved)
+                   Assert.Contains("<value>Radio 1</value>", saved)
+               End Sub)
+    End Sub
 End Class
