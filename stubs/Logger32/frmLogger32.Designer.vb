@@ -1,3 +1,4 @@
+' Logger32 stand-in: the layout of its window.
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmLogger32
     Inherits System.Windows.Forms.Form
