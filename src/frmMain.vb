@@ -72,32 +72,40 @@ Public Class frmMain
         If Len(sndData) > 0 And Logger32TextBoxhWnd <> 0 Then
             SendMessage(Logger32TextBoxhWnd, 12, 0, sndData)
         End If
-        ' AppActivate raises an error if no window titled "Logger32" exists.
-        AppActivate("Logger32")
+        ActivateLogger32()
     End Sub
 
 
     Private Sub Command2_Click(eventSender As Object, eventArgs As EventArgs) Handles Command2.Click
         PostMessage(Logger32Handle, L32Msg, 25, 1)
         PostMessage(Logger32Handle, L32Msg, 26, 1)
-        AppActivate("Logger32")
+        ActivateLogger32()
     End Sub
 
 
     Private Sub Command3_Click(eventSender As Object, eventArgs As EventArgs) Handles Command3.Click
         PostMessage(Logger32Handle, L32Msg, 12, 0)
-        AppActivate("Logger32")
+        ActivateLogger32()
     End Sub
 
     Private Sub Command4_Click(eventSender As Object, eventArgs As EventArgs) Handles Command4.Click
         PostMessage(Logger32Handle, L32Msg, 11, 0)
-        AppActivate("Logger32")
+        ActivateLogger32()
     End Sub
 
     Private Sub Command5_Click(eventSender As Object, eventArgs As EventArgs) Handles Command5.Click
         PostMessage(Logger32Handle, L32Msg, 25, 0)
         PostMessage(Logger32Handle, L32Msg, 26, 0)
-        AppActivate("Logger32")
+        ActivateLogger32()
+    End Sub
+
+    ' AppActivate raises an error if no window titled "Logger32" exists: Logger32 has closed or
+    ' has not started, and there is nothing to bring forward.
+    Private Sub ActivateLogger32()
+        Try
+            AppActivate("Logger32")
+        Catch ex As ArgumentException
+        End Try
     End Sub
 
     Private Sub frmMain_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load

@@ -143,6 +143,12 @@ Public Class Logger32Tests
                    For Each sent In {"25 LParam 1", "26 LParam 1", "25 LParam 0", "26 LParam 0", "12 LParam 0", "11 LParam 0"}
                        Assert.Contains("Logger32 1: WParam " & sent, log)
                    Next
+                   ' Once Logger32 has closed there is no window to bring forward; no click fails.
+                   logger.Close()
+                   Ui.Pump(200)
+                   For Each button In {main.Command1, main.Command2, main.Command3, main.Command4, main.Command5}
+                       button.PerformClick()
+                   Next
                End Sub)
     End Sub
 
