@@ -193,14 +193,14 @@ Public Class frmMain
     End Sub
 
     Private Sub RichTextBox1_TextChanged(eventSender As Object, eventArgs As EventArgs) Handles RichTextBox1.TextChanged
-        Dim ssss As Single
+        Dim tagPos As Integer
         If RichTextBox1.Text <> "" Then
             RichTextBox1.SelectionStart = Len(RichTextBox1.Text)
             ' InStr is 1-based and returns the first match, so with several records in the text
             ' the earliest tag sets the mode. Tags are tried in this order: APP_RADIO_MODE, JTDX
             ' FT4, JTDX FT8, MODE.
-            ssss = InStr(RichTextBox1.Text, "<APP_RADIO_MODE:")
-            If ssss Then
+            tagPos = InStr(RichTextBox1.Text, "<APP_RADIO_MODE:")
+            If tagPos Then
                 posMode = InStr(RichTextBox1.Text, "<APP_RADIO_MODE:")
                 ' "<APP_RADIO_MODE:" is 16 characters, so posMode + 16 is the length digit and
                 ' posMode + 18 skips that digit and the ">". Only single-digit lengths are read.
@@ -208,18 +208,18 @@ Public Class frmMain
                 strMode = Mid(RichTextBox1.Text, posMode + 18, lenMode)
                 ShowMode()
             Else
-                ssss = InStr(RichTextBox1.Text, "<APP_JTDX_MODE:3>FT4")
-                If ssss Then
+                tagPos = InStr(RichTextBox1.Text, "<APP_JTDX_MODE:3>FT4")
+                If tagPos Then
                     strMode = "FT4"
                     ShowMode()
                 Else
-                    ssss = InStr(RichTextBox1.Text, "<APP_JTDX_MODE:3>FT8")
-                    If ssss Then
+                    tagPos = InStr(RichTextBox1.Text, "<APP_JTDX_MODE:3>FT8")
+                    If tagPos Then
                         strMode = "FT8"
                         ShowMode()
                     Else
-                        ssss = InStr(RichTextBox1.Text, "<MODE:")
-                        If ssss Then
+                        tagPos = InStr(RichTextBox1.Text, "<MODE:")
+                        If tagPos Then
                             posMode = InStr(RichTextBox1.Text, "<MODE:")
                             ' Same layout with the 6-character "<MODE:". For example,
                             ' "<MODE:3>SSB" gives lenMode 3 and strMode "SSB".
@@ -227,8 +227,8 @@ Public Class frmMain
                             strMode = Mid(RichTextBox1.Text, posMode + 8, lenMode)
                             ShowMode()
                         Else
-                            ssss = InStr(RichTextBox1.Text, "<APP_RADIO_MODE:")
-                            If ssss Then
+                            tagPos = InStr(RichTextBox1.Text, "<APP_RADIO_MODE:")
+                            If tagPos Then
                                 posMode = InStr(RichTextBox1.Text, "<APP_RADIO_MODE:")
                                 lenMode = Val(Mid(RichTextBox1.Text, posMode + 16, 1))
                                 strMode = Mid(RichTextBox1.Text, posMode + 18, lenMode)
