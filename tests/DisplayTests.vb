@@ -1,6 +1,6 @@
 Option Explicit On
 
-' Jobs 1 and 9 to 14: the display and what its right-click menu does.
+' The display and what its right-click menu does.
 Public Class DisplayTests
     Private Const WM_MOUSEMOVE = &H200
     Private Const WM_LBUTTONDOWN = &H201

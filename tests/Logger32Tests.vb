@@ -1,7 +1,7 @@
 Option Explicit On
 
-' Jobs 2 to 8 and the exit notice of job 14: Logger32's stand-in and yourRadio in one process,
-' as the stand-in runs them, talking through real messages. Each waits out the 5 s poll.
+' Logger32's stand-in and yourRadio in one process, as the stand-in runs them, talking through
+' real messages. Each waits out the 5 s poll.
 Public Class Logger32Tests
     Private ReadOnly received As New IO.StringWriter()
     Private logger As frmLogger32
